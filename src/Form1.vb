@@ -127,7 +127,7 @@ Public Class Form1
 
                 ' A line is accepted if it exists as written, or relative to LFold. With ChOmit
                 ' checked, it is accepted without either check.
-                If Dir(sTxtString) <> "" Or Dir(LFold.Text & "\" & sTxtString) <> "" Or ChOmit.Checked Then
+                If Dir(sTxtString) <> "" Or Dir(LFold.Text & Path.DirectorySeparatorChar & sTxtString) <> "" Or ChOmit.Checked Then
                     sExt = ""
                     Dim pos As Integer = InStrRev(sTxtString, ".")
                     On Error Resume Next
@@ -143,7 +143,7 @@ Public Class Form1
                         If sTxtString <> LSY.Text Then
                             ' Bare names from the list are resolved against LFold.
                             If Dir(sTxtString, Microsoft.VisualBasic.FileAttribute.Normal) = "" Then
-                                sTxtString = LFold.Text & "\" & sTxtString
+                                sTxtString = LFold.Text & Path.DirectorySeparatorChar & sTxtString
                             End If
                             If Dir(sTxtString, Microsoft.VisualBasic.FileAttribute.Normal) <> "" Then
                                 If ImagHandle(sTxtString) Then
@@ -224,7 +224,7 @@ Public Class Form1
         ' Dir() with no argument continues this same search. No other Dir(pattern) call may run
         ' inside the loop, or the enumeration switches to the new pattern. Only the top level of
         ' the folder is scanned.
-        sFile = Dir(folder & "\" & "*.*", Microsoft.VisualBasic.vbNormal)
+        sFile = Dir(folder & Path.DirectorySeparatorChar & "*.*", Microsoft.VisualBasic.vbNormal)
         Dim TFiExt As String
         Dim Tpos As Long
         TFiExt = ""
@@ -238,9 +238,12 @@ Public Class Form1
                 ' with no error from Mid.
                 If (InStr(".bmp;.jpeg;.jpg;.png;.gif;.tif;.tiff", TFiExt) And Err.Number = 0) Or ChOmit.Checked Then
                     If Fi > Tc Then Exit Function
-                    Dim TSFile As String = folder & "\" & sFile
+                    Dim TSFile As String = folder & Path.DirectorySeparatorChar & sFile
                     If TSFile <> LSY.Text Then
-                        Dim ImagRS As Boolean = ImagHandle(TSFile)
+                        ' Set apart from the call, so that a file whose call fails does not keep
+                        ' the result of the file before it.
+                        Dim ImagRS As Boolean = False
+                        ImagRS = ImagHandle(TSFile)
                         If ImagRS Then
                             Fi = Fi + 1
                         End If
@@ -281,10 +284,13 @@ Public Class Form1
         Dim rec As New Rectangle(rx, ry, rw, rh)
         Dim cloneBitMap As Bitmap
         On Error Resume Next
-        ' Cloning to 32bpp ARGB matters because Graphics.FromImage raises an error on indexed
-        ' pixel formats such as 8-bit GIF. With the clone, the logo and text can be drawn whatever
-        ' the source format is.
-        cloneBitMap = bmp.Clone(rec, Imaging.PixelFormat.Format32bppArgb)
+        ' A 32bpp ARGB copy matters because Graphics.FromImage raises an error on indexed pixel
+        ' formats such as 8-bit GIF. Mono's Clone keeps the indexed format, so the cropped clone is
+        ' copied into a new Bitmap, which is 32bpp ARGB. With that copy, the logo and text can be
+        ' drawn whatever the source format is.
+        Dim cropBitMap As Bitmap = bmp.Clone(rec, Imaging.PixelFormat.Format32bppArgb)
+        cloneBitMap = New Bitmap(cropBitMap)
+        cropBitMap.Dispose()
         r = Err.Number & Err.Description
         ' A Bitmap opened from a file keeps that file locked until it is disposed. Releasing it
         ' here is what lets overwrite mode save back to the same path.
@@ -352,9 +358,9 @@ Public Class Form1
         bmp.Dispose()
         bmp = Nothing
         Dim lst As Integer
-        ' Splits the name at the last backslash and the last dot. For example, "C:\p\a.b.jpg"
-        ' gives pname "a.b" and Pext "jpg".
-        lst = InStrRev(sFile, "\")
+        ' Splits the name at the last directory separator and the last dot. For example,
+        ' "C:\p\a.b.jpg" on Windows gives pname "a.b" and Pext "jpg".
+        lst = InStrRev(sFile, Path.DirectorySeparatorChar)
         Dim pname As String
         pname = Mid(sFile, lst + 1)
         lst = InStrRev(pname, ".")
@@ -367,9 +373,9 @@ Public Class Form1
             savefile = sFile
         Else
             If ChKeep.Checked Then
-                savefile = LOutDir.Text & "\" & pname & "." & Pext
+                savefile = LOutDir.Text & Path.DirectorySeparatorChar & pname & "." & Pext
             Else
-                savefile = LOutDir.Text & "\" & pname & "." & CmbOut.Text
+                savefile = LOutDir.Text & Path.DirectorySeparatorChar & pname & "." & CmbOut.Text
             End If
         End If
         On Error Resume Next
@@ -415,10 +421,25 @@ Public Class Form1
             grap.DrawString(Me.TSY.Text, newFont1, FBrush, loc3, loc4)
             grap.Dispose()
         End If
+        ' The file is written in the format that its extension names. Another extension keeps the
+        ' bitmap's own format, as a plain Save does.
+        Dim fmt As Imaging.ImageFormat = cloneBitMap.RawFormat
+        Select Case LCase(Path.GetExtension(savefile))
+            Case ".jpg", ".jpeg"
+                fmt = Imaging.ImageFormat.Jpeg
+            Case ".png"
+                fmt = Imaging.ImageFormat.Png
+            Case ".tif", ".tiff"
+                fmt = Imaging.ImageFormat.Tiff
+            Case ".gif"
+                fmt = Imaging.ImageFormat.Gif
+            Case ".bmp"
+                fmt = Imaging.ImageFormat.Bmp
+        End Select
         Dim ctrs As Integer
         Do
             On Error Resume Next
-            cloneBitMap.Save(savefile)
+            cloneBitMap.Save(savefile, fmt)
             ' VB error 61 means the disk is full. The user may free space and retry. Success, or
             ' any other error, leaves the loop.
             If Err.Number = 61 Then
