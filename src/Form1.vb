@@ -112,6 +112,7 @@ Public Class Form1
                 Exit Sub
             End If
             Gb.Enabled = False
+            Fi = 0
             LSt.Text = "状态：正在读取数据并缓存中，并未死机，请耐心等候..."
             Dim sr As StreamReader
             On Error Resume Next
@@ -146,7 +147,9 @@ Public Class Form1
                                 sTxtString = LFold.Text & Path.DirectorySeparatorChar & sTxtString
                             End If
                             If Dir(sTxtString, Microsoft.VisualBasic.FileAttribute.Normal) <> "" Then
-                                If ImagHandle(sTxtString) Then
+                                Dim ImagRS As Boolean = False
+                                ImagRS = ImagHandle(sTxtString)
+                                If ImagRS Then
                                     Fi = Fi + 1
                                 End If
                             End If
@@ -164,8 +167,8 @@ Public Class Form1
             Dim rs As MsgBoxResult = MsgBox("处理完毕！" & vbCrLf & "要打开输出文件夹吗？", MsgBoxStyle.Information Or MsgBoxStyle.OkCancel, "消息")
             If rs = MsgBoxResult.Ok Then
                 If ChOverWr.Checked Then
-                    ' In overwrite mode the results sit beside the originals.
-                    Shell("explorer.exe """ & LInDir.Text & """", vbNormalFocus)
+                    ' In overwrite mode the results sit beside the originals, under LFold.
+                    Shell("explorer.exe """ & LFold.Text & """", vbNormalFocus)
                 Else
                     Shell("explorer.exe """ & LOutDir.Text & """", vbNormalFocus)
                 End If
@@ -185,9 +188,9 @@ Public Class Form1
             BOutDir_Click(sender, e)
             Exit Sub
         End If
-        ' This is a text match: any output path that contains the input path is refused, including
-        ' the same folder. For example, input "D:\a" also rejects output "D:\ab".
-        If Not ChOverWr.Checked And InStr(LOutDir.Text, LInDir.Text) Then
+        ' This is a text match: any output path that contains the input path and a separator is
+        ' refused, including the same folder. For example, input "D:\a" rejects "D:\a\b", not "D:\ab".
+        If Not ChOverWr.Checked And InStr(LOutDir.Text & Path.DirectorySeparatorChar, LInDir.Text.TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar) Then
             MsgBox("输出文件夹指定非法，请勿指定为输入文件夹的子文件夹！", MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "消息")
             BOutDir_Click(sender, e)
             Exit Sub
@@ -260,7 +263,7 @@ Public Class Form1
     ''' <summary>
     ''' Crops one image by the four percentages, optionally stamps a logo and text, then saves it.
     ''' An unreadable file raises an error that goes to the caller's On Error Resume Next, so the
-    ''' caller's result variable stays False.
+    ''' caller's result variable stays False. A crop or save that fails returns False.
     ''' </summary>
     Private Function ImagHandle(ByVal sFile As String) As Boolean
         Dim r As String = ""
@@ -420,6 +423,9 @@ Public Class Form1
 
             grap.DrawString(Me.TSY.Text, newFont1, FBrush, loc3, loc4)
             grap.Dispose()
+            newFont1.Dispose()
+            FBrush.Dispose()
+            FBrush2.Dispose()
         End If
         ' The file is written in the format that its extension names. Another extension keeps the
         ' bitmap's own format, as a plain Save does.
@@ -450,7 +456,7 @@ Public Class Form1
         Loop While ctrs = MsgBoxResult.Retry
         cloneBitMap.Dispose()
         cloneBitMap = Nothing
-        Return True
+        Return Err.Number = 0
     End Function
 
     ''' <summary>

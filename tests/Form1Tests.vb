@@ -1,4 +1,4 @@
-''' <summary>
+﻿''' <summary>
 ''' Drives Form1 as a user would: each test gets a shown window and its own folder, in/ and out/.
 ''' </summary>
 Public Class Form1Tests
@@ -120,6 +120,11 @@ Public Class Form1Tests
         Assert.Equal(New Size(600, 320), SizeOf(Path.Combine(OutDir, "b.jpg")))
         Assert.Equal(New Size(300, 240), SizeOf(Path.Combine(OutDir, "c.jpg")))
         Assert.EndsWith("3", F.LSt.Text)
+        ' Left and right together over 100 leave no image to write, so none is counted.
+        F.NLeft.Value = 60
+        F.NRight.Value = 50
+        CropFolder()
+        Assert.EndsWith("0", F.LSt.Text)
     End Sub
 
     <Fact>
@@ -166,6 +171,8 @@ Public Class Form1Tests
         F.LTxt.Text = list
         CropFolder()
         Assert.Equal({"a.jpg", "b.jpg"}, Names(OutDir))
+        CropFolder()
+        Assert.EndsWith("2", F.LSt.Text)
     End Sub
 
     <Fact>
