@@ -299,64 +299,61 @@ Public Class Form1
         ' here is what lets overwrite mode save back to the same path.
         bmp.Dispose()
         bmp = Nothing
-        Dim xdb As Double = 1
+        Dim zoom As Double = 1
         If ChWaterMark.Checked Then
-            xdb = NZoom.Value / 100
-            Dim luode As Image
-            Dim saimt As Image = Image.FromFile(LSY.Text)
-            Dim vw As Integer = saimt.Width
-            Dim vh As Integer = saimt.Height
+            zoom = NZoom.Value / 100
+            Dim logo As Image
+            Dim logoFile As Image = Image.FromFile(LSY.Text)
+            Dim vw As Integer = logoFile.Width
+            Dim vh As Integer = logoFile.Height
             ' This is the logo's aspect ratio. Both sides below are derived from it so the logo is
             ' not distorted.
-            Dim waik As Double = vw / vh ' Width is how many times of Height
+            Dim logoRatio As Double = vw / vh ' Width is how many times of Height
             ' The logo is fitted to NZoom percent of the cropped width, then capped at the same
             ' percent of the height. With a 1000x800 crop at 20%, a 400x100 logo becomes 200x50. A
             ' 100x400 logo first gets 200x800, which exceeds the 160 cap, so it becomes 40x160.
-            vw = cloneBitMap.Width * xdb
-            vh = vw / waik
-            If vh > cloneBitMap.Height * xdb Then
-                vh = cloneBitMap.Height * xdb
-                vw = vh * waik
+            vw = cloneBitMap.Width * zoom
+            vh = vw / logoRatio
+            If vh > cloneBitMap.Height * zoom Then
+                vh = cloneBitMap.Height * zoom
+                vw = vh * logoRatio
             End If
-            ' The scaled copy is independent of saimt, so the logo file can be released straight
-            ' away.
-            luode = New Bitmap(saimt, vw, vh)
-            saimt.Dispose()
-            saimt = Nothing
+            ' The scaled copy is independent of logoFile, so the file can be released straight away.
+            logo = New Bitmap(logoFile, vw, vh)
+            logoFile.Dispose()
+            logoFile = Nothing
 
-            Dim waimark = luode
             Dim graph As Graphics = Graphics.FromImage(cloneBitMap)
             Dim locx As Long : Dim locy As Long
             ' The indices follow the CmbSY items: 0 bottom right, 1 top right, 2 bottom left, 3
             ' top left, 4 bottom centre, 5 top centre, 6 centre. CmbSyPos uses the same order.
             Select Case CmbSY.SelectedIndex
                 Case 0
-                    locx = cloneBitMap.Width - waimark.Width
-                    locy = cloneBitMap.Height - waimark.Height
+                    locx = cloneBitMap.Width - logo.Width
+                    locy = cloneBitMap.Height - logo.Height
                 Case 1
-                    locx = cloneBitMap.Width - waimark.Width
+                    locx = cloneBitMap.Width - logo.Width
                     locy = 0
                 Case 2
                     locx = 0
-                    locy = cloneBitMap.Height - waimark.Height
+                    locy = cloneBitMap.Height - logo.Height
                 Case 3
                     locx = 0
                     locy = 0
                 Case 4
-                    locy = cloneBitMap.Height - waimark.Height
-                    locx = (cloneBitMap.Width - waimark.Width) / 2
+                    locy = cloneBitMap.Height - logo.Height
+                    locx = (cloneBitMap.Width - logo.Width) / 2
                 Case 5
-                    locx = (cloneBitMap.Width - waimark.Width) / 2
+                    locx = (cloneBitMap.Width - logo.Width) / 2
                     locy = 0
                 Case 6
-                    locx = (cloneBitMap.Width - waimark.Width) / 2
-                    locy = (cloneBitMap.Height - waimark.Height) / 2
+                    locx = (cloneBitMap.Width - logo.Width) / 2
+                    locy = (cloneBitMap.Height - logo.Height) / 2
             End Select
-            graph.DrawImage(waimark, New Rectangle(locx, locy, waimark.Width, waimark.Height), 0, 0, waimark.Width, waimark.Height, GraphicsUnit.Pixel)
-            luode.Dispose()
-            luode = Nothing
+            graph.DrawImage(logo, New Rectangle(locx, locy, logo.Width, logo.Height), 0, 0, logo.Width, logo.Height, GraphicsUnit.Pixel)
+            logo.Dispose()
+            logo = Nothing
             graph.Dispose()
-            waimark = Nothing
         End If
         bmp.Dispose()
         bmp = Nothing
