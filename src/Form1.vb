@@ -2,7 +2,7 @@ Imports System.IO
 Public Class Form1
     Private Fi As Double
     Private Tc As Double
-    Private ScreenW As Integer
+    Private BaseWidth As Integer
     Private Abrt As Boolean
     Private Sub ChWaterMark_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles ChWaterMark.CheckedChanged
         CmbSY.Enabled = ChWaterMark.Checked
@@ -56,7 +56,7 @@ Public Class Form1
         ' Tag is "1" from the designer. It matches the value stored by the middle-click handler.
         If rs = Me.Tag Then Tc = 999999999
         ' The width at load is the base for the widened and narrow layouts.
-        ScreenW = Me.Width
+        BaseWidth = Me.Width
     End Sub
 
     Private Sub BIndir_Click(sender As System.Object, e As System.EventArgs) Handles BIndir.Click
@@ -357,16 +357,16 @@ Public Class Form1
         End If
         bmp.Dispose()
         bmp = Nothing
-        Dim lst As Integer
+        Dim lastPos As Integer
         ' Splits the name at the last directory separator and the last dot. For example,
         ' "C:\p\a.b.jpg" on Windows gives pname "a.b" and Pext "jpg".
-        lst = InStrRev(sFile, Path.DirectorySeparatorChar)
+        lastPos = InStrRev(sFile, Path.DirectorySeparatorChar)
         Dim pname As String
-        pname = Mid(sFile, lst + 1)
-        lst = InStrRev(pname, ".")
+        pname = Mid(sFile, lastPos + 1)
+        lastPos = InStrRev(pname, ".")
         Dim Pext As String
-        Pext = Mid(pname, lst + 1)
-        pname = Strings.Left(pname, lst - 1)
+        Pext = Mid(pname, lastPos + 1)
+        pname = Strings.Left(pname, lastPos - 1)
         Dim savefile As String = ""
         ' Overwrite mode writes back to the source path.
         If ChOverWr.Checked Then
@@ -382,45 +382,45 @@ Public Class Form1
         If TSY.Text <> "" And ChSYTxt.Checked Then
             Dim grap As Graphics = Graphics.FromImage(cloneBitMap)
             grap.DrawImage(cloneBitMap, 0, 0, cloneBitMap.Width, cloneBitMap.Height)
-            Dim newFont1 As Font
+            Dim textFont As Font
             If ChB.Checked Then
-                newFont1 = New Font(CmbFontname.Text, NFontSize.Value, FontStyle.Bold)
+                textFont = New Font(CmbFontname.Text, NFontSize.Value, FontStyle.Bold)
             Else
-                newFont1 = New Font(CmbFontname.Text, NFontSize.Value, FontStyle.Regular)
+                textFont = New Font(CmbFontname.Text, NFontSize.Value, FontStyle.Regular)
             End If
             Dim FBrush As Brush = New SolidBrush(PFontcolor.BackColor)
             Dim FBrush2 As Brush = New SolidBrush(PFontcolor.BackColor)
-            Dim loc3 As Integer : Dim loc4 As Integer
+            Dim textX As Integer : Dim textY As Integer
             ' The hidden LScale label, which is auto-sized and kept in step with the text, font
             ' and size by UpdateFont, supplies the text extent used for placement.
             Select Case CmbSyPos.SelectedIndex
                 Case 0
-                    loc3 = cloneBitMap.Width - Me.LScale.Width
-                    loc4 = cloneBitMap.Height - Me.LScale.Height
+                    textX = cloneBitMap.Width - Me.LScale.Width
+                    textY = cloneBitMap.Height - Me.LScale.Height
                 Case 1
-                    loc3 = cloneBitMap.Width - Me.LScale.Width
-                    loc4 = 0
+                    textX = cloneBitMap.Width - Me.LScale.Width
+                    textY = 0
                 Case 2
-                    loc3 = 0
-                    loc4 = cloneBitMap.Height - Me.LScale.Height
+                    textX = 0
+                    textY = cloneBitMap.Height - Me.LScale.Height
                 Case 3
-                    loc3 = 0
-                    loc4 = 0
+                    textX = 0
+                    textY = 0
                 Case 4
-                    loc4 = cloneBitMap.Height - Me.LScale.Height
-                    loc3 = (cloneBitMap.Width - Me.LScale.Width) / 2
+                    textY = cloneBitMap.Height - Me.LScale.Height
+                    textX = (cloneBitMap.Width - Me.LScale.Width) / 2
                 Case 5
-                    loc3 = (cloneBitMap.Width - Me.LScale.Width) / 2
-                    loc4 = 0
+                    textX = (cloneBitMap.Width - Me.LScale.Width) / 2
+                    textY = 0
                 Case 6
-                    loc3 = (cloneBitMap.Width - Me.LScale.Width) / 2
-                    loc4 = (cloneBitMap.Height - Me.LScale.Height) / 2
+                    textX = (cloneBitMap.Width - Me.LScale.Width) / 2
+                    textY = (cloneBitMap.Height - Me.LScale.Height) / 2
             End Select
 
 
-            grap.DrawString(Me.TSY.Text, newFont1, FBrush, loc3, loc4)
+            grap.DrawString(Me.TSY.Text, textFont, FBrush, textX, textY)
             grap.Dispose()
-            newFont1.Dispose()
+            textFont.Dispose()
             FBrush.Dispose()
             FBrush2.Dispose()
         End If
@@ -488,9 +488,9 @@ Public Class Form1
         If ChSYTxt.Checked Then
             ' LPre sits at x=629, just past the normal client width, so it only shows once the
             ' form is widened.
-            Me.Width = ScreenW * 1.6
+            Me.Width = BaseWidth * 1.6
         Else
-            Me.Width = ScreenW
+            Me.Width = BaseWidth
         End If
     End Sub
 
@@ -499,38 +499,38 @@ Public Class Form1
     ''' cannot be created leaves the previous font in place.
     ''' </summary>
     Private Sub UpdateFont()
-        Dim oldtxt As Font = LPre.Font
+        Dim oldPreFont As Font = LPre.Font
 
         If ChB.Checked Then
             On Error Resume Next
-            LPre.Font = New Font(CmbFontname.Text, NFontSize.Value, FontStyle.Bold, oldtxt.Unit)
+            LPre.Font = New Font(CmbFontname.Text, NFontSize.Value, FontStyle.Bold, oldPreFont.Unit)
 
         Else
 
             On Error Resume Next
-            LPre.Font = New Font(CmbFontname.Text, NFontSize.Value, FontStyle.Regular, oldtxt.Unit)
+            LPre.Font = New Font(CmbFontname.Text, NFontSize.Value, FontStyle.Regular, oldPreFont.Unit)
         End If
         On Error Resume Next
         LPre.ForeColor = PFontcolor.BackColor
-        oldtxt = Nothing
+        oldPreFont = Nothing
         ' LScale mirrors the watermark text and font so that its auto-sized Width and Height can
         ' position the text in ImagHandle.
-        Dim oldtxt1 As Font = LScale.Font
+        Dim oldScaleFont As Font = LScale.Font
         LScale.Text = TSY.Text
 
 
         If ChB.Checked Then
             On Error Resume Next
-            LScale.Font = New Font(CmbFontname.Text, NFontSize.Value, FontStyle.Bold, oldtxt1.Unit)
+            LScale.Font = New Font(CmbFontname.Text, NFontSize.Value, FontStyle.Bold, oldScaleFont.Unit)
 
         Else
 
             On Error Resume Next
-            LScale.Font = New Font(CmbFontname.Text, NFontSize.Value, FontStyle.Regular, oldtxt1.Unit)
+            LScale.Font = New Font(CmbFontname.Text, NFontSize.Value, FontStyle.Regular, oldScaleFont.Unit)
         End If
         On Error Resume Next
         LScale.ForeColor = PFontcolor.BackColor
-        oldtxt1 = Nothing
+        oldScaleFont = Nothing
     End Sub
 
     Private Sub CmbFontname_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
@@ -619,8 +619,8 @@ Public Class Form1
     End Sub
 
     Private Sub BStop_Click(sender As System.Object, e As System.EventArgs) Handles BStop.Click
-        Dim v As MsgBoxResult = MsgBox("终止操作？", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation Or MsgBoxStyle.Question, "消息")
-        If v = MsgBoxResult.Yes Then
+        Dim MsgResult As MsgBoxResult = MsgBox("终止操作？", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation Or MsgBoxStyle.Question, "消息")
+        If MsgResult = MsgBoxResult.Yes Then
             BStop.Visible = False
             ' The running loop sees this flag only after its current file.
             Abrt = True
