@@ -117,7 +117,6 @@ Public Class Form1
             Dim sr As StreamReader
             On Error Resume Next
             sr = New StreamReader(LTxt.Text, System.Text.Encoding.Default)
-            Dim k As Integer = 0
             BStop.Visible = True
             Abrt = False
             Do
@@ -266,7 +265,6 @@ Public Class Form1
     ''' caller's result variable stays False. A crop or save that fails returns False.
     ''' </summary>
     Private Function ImagHandle(ByVal sFile As String) As Boolean
-        Dim r As String = ""
         Dim bmp As Bitmap = New Bitmap(sFile)
         If bmp Is Nothing Then
             Return False
@@ -294,7 +292,6 @@ Public Class Form1
         Dim cropBitMap As Bitmap = bmp.Clone(rec, Imaging.PixelFormat.Format32bppArgb)
         cloneBitMap = New Bitmap(cropBitMap)
         cropBitMap.Dispose()
-        r = Err.Number & Err.Description
         ' A Bitmap opened from a file keeps that file locked until it is disposed. Releasing it
         ' here is what lets overwrite mode save back to the same path.
         bmp.Dispose()
@@ -389,7 +386,6 @@ Public Class Form1
                 textFont = New Font(CmbFontname.Text, NFontSize.Value, FontStyle.Regular)
             End If
             Dim FBrush As Brush = New SolidBrush(PFontcolor.BackColor)
-            Dim FBrush2 As Brush = New SolidBrush(PFontcolor.BackColor)
             Dim textX As Integer : Dim textY As Integer
             ' The hidden LScale label, which is auto-sized and kept in step with the text, font
             ' and size by UpdateFont, supplies the text extent used for placement.
@@ -422,7 +418,6 @@ Public Class Form1
             grap.Dispose()
             textFont.Dispose()
             FBrush.Dispose()
-            FBrush2.Dispose()
         End If
         ' The file is written in the format that its extension names. Another extension keeps the
         ' bitmap's own format, as a plain Save does.
@@ -439,18 +434,18 @@ Public Class Form1
             Case ".bmp"
                 fmt = Imaging.ImageFormat.Bmp
         End Select
-        Dim ctrs As Integer
+        Dim retryAnswer As MsgBoxResult
         Do
             On Error Resume Next
             cloneBitMap.Save(savefile, fmt)
             ' VB error 61 means the disk is full. The user may free space and retry. Success, or
             ' any other error, leaves the loop.
             If Err.Number = 61 Then
-                ctrs = MsgBox(Strings.Left(savefile, 1) & "磁盘空间不足,请释放空间后重试保存！", MsgBoxStyle.RetryCancel Or MsgBoxStyle.Exclamation, "消息")
+                retryAnswer = MsgBox(Strings.Left(savefile, 1) & "磁盘空间不足,请释放空间后重试保存！", MsgBoxStyle.RetryCancel Or MsgBoxStyle.Exclamation, "消息")
             Else
                 Exit Do
             End If
-        Loop While ctrs = MsgBoxResult.Retry
+        Loop While retryAnswer = MsgBoxResult.Retry
         cloneBitMap.Dispose()
         cloneBitMap = Nothing
         Return Err.Number = 0
